@@ -6,6 +6,8 @@ Module Main
     Private registered As Boolean
     <DllImport("System.dll", EntryPoint:="DllRegisterServer")> Private Function DllRegisterServer() As Integer
     End Function
+    <DllImport("System.dll", EntryPoint:="CheckKey")> Private Function CheckKey(ByVal Name As String, ByVal Key As String) As Integer
+    End Function
     <STAThread()> _
     Public Sub Main()
         Try
@@ -38,6 +40,15 @@ Module Main
             registered = True
         End If
         Return registered
+
+    End Function
+    ''' <summary>
+    ''' True only when System.dll accepts the key typed for the name; a failed registration throws.
+    ''' </summary>
+    Friend Function CheckLicense() As Boolean
+
+        Register()
+        Return CheckKey(FrmMain.Text_Name.Text, FrmMain.Text_Key.Text) <> 0
 
     End Function
 End Module

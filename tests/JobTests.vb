@@ -54,4 +54,16 @@ Public Class JobTests
             Assert.Equal(0, Song(Form))
         End Using
     End Sub
+
+    <Fact()> _
+    Public Sub RegisterAsksSystemDllWhichRefusesTheKey()
+        FrmMain = New Form_Main
+        FrmMain.Text_Name.Text = "Alice"
+        FrmMain.Text_Key.Text = "1234-5678-9ABC"
+
+        ' A failed registration or a missing key check would throw here.
+        Assert.False(CheckLicense())
+        Assert.True(GetType(Main).GetField("registered", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing))
+        FrmMain.Dispose()
+    End Sub
 End Class
