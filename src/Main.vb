@@ -25,6 +25,7 @@ Module Main
             Buff = Nothing
         Catch ex As Exception
             MsgBox("Couldn't initialize Sound system !", MsgBoxStyle.Critical, "Aborting...")
+            Exit Sub
         End Try
 
         FrmMain = New Form_Main
