@@ -46,7 +46,7 @@ Public Class Form_Main
         Dim Buff(Stream.Length - 1) As Byte
 
         ' FMOD receives an unmanaged copy, which the garbage collector cannot move; it is freed
-        ' only when the form closes.
+        ' with its song when the song is reloaded or the form closes.
         SongBuff = Marshal.AllocHGlobal(CInt(Stream.Length))
         Stream.Read(Buff, 0, Stream.Length)
         Stream.Close()
@@ -61,7 +61,10 @@ Public Class Form_Main
         If CheckBox1.Checked Then
             FMOD.FMUSIC_StopSong(SongHandle)
         Else
-            ' Unchecking reloads the song from the resource and restarts it from the beginning.
+            ' Unchecking frees the stopped song and its copy, then reloads the song from the
+            ' resource and restarts it from the beginning.
+            FMOD.FMUSIC_FreeSong(SongHandle)
+            Marshal.FreeHGlobal(SongBuff)
             PlayMusic()
         End If
     End Sub
