@@ -107,7 +107,7 @@ Module FMOD
     ''' <summary>
     ''' This takes the same module handle as FMUSIC_PlaySong and FMUSIC_FreeSong.
     ''' </summary>
-    Declare Function FMUSIC_StopSong Lib "fmod.dll" Alias "_FMUSIC_StopSong@4" (ByVal Sognmodule As Integer) As Byte
+    Declare Function FMUSIC_StopSong Lib "fmod.dll" Alias "_FMUSIC_StopSong@4" (ByVal modulehandle As Integer) As Byte
 
     ' For FFT calculation
     Declare Function FSOUND_DSP_GetSpectrum Lib "fmod.dll" Alias "_FSOUND_DSP_GetSpectrum@0" () As IntPtr
