@@ -119,12 +119,9 @@ Module FMOD
     Declare Function FSOUND_DSP_GetFFTUnit Lib "fmod.dll" Alias "_FSOUND_DSP_GetFFTUnit@0" () As Integer
 
     Sub Initialize()
-        Dim Result As Boolean
-
         ' The sound system is set up with a 44100 Hz mix rate, 32 channels and no flags. The Byte
-        ' result becomes True when nonzero, but it is not returned, so callers learn of a failure
-        ' only through FSOUND_GetError.
-        Result = FSOUND_Init(44100, 32, 0)
+        ' result is not returned, so callers learn of a failure only through FSOUND_GetError.
+        FSOUND_Init(44100, 32, 0)
     End Sub
 
     ''' <summary>
