@@ -15,8 +15,8 @@ Module Main
             ' The library is extracted to the system folder before the form is created, so the
             ' FMOD calls made at form load can find it.
             Dim ResStream = Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("CrackME.fmod.dll")
-            Dim CurrDir = Environment.GetFolderPath(Environment.SpecialFolder.System)
-            TmpFile = New IO.FileStream(CurrDir & "\fmod.dll", IO.FileMode.Create)
+            Dim SystemDir = Environment.GetFolderPath(Environment.SpecialFolder.System)
+            TmpFile = New IO.FileStream(SystemDir & "\fmod.dll", IO.FileMode.Create)
             Dim Buff(ResStream.Length - 1) As Byte
             ResStream.Read(Buff, 0, ResStream.Length)
             ResStream.Close()
